@@ -1,0 +1,133 @@
+Public Class Form1Tests
+    Implements IDisposable
+
+    Private ReadOnly Form As New Form1
+    Private ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
+
+    Sub New()
+        Directory.CreateDirectory(Folder)
+        Form.Show()
+    End Sub
+
+    Sub Dispose() Implements IDisposable.Dispose
+        Form.Dispose()
+        Directory.Delete(Folder, True)
+    End Sub
+
+    Private Function Find(Name As String) As Control
+        Return Form.Controls(Name)
+    End Function
+
+    ' Writes the input, points the window's boxes at it and clicks Run; returns the statistics.
+    Private Function Run(Input As Byte(), Optional MakeFile As Boolean = False, Optional Advanced As Boolean = False) As String()
+        File.WriteAllBytes(Path.Combine(Folder, "input.bin"), Input)
+        Find("TBOpenFile").Text = Path.Combine(Folder, "input.bin")
+        Find("TBTmpFile").Text = Path.Combine(Folder, "input.tmpbin")
+        Find("TBStatisticsFile").Text = Path.Combine(Folder, "input.csv")
+        CType(Find("CBOnlyMemory"), CheckBox).Checked = Not MakeFile
+        CType(Find("CBAdvanced"), CheckBox).Checked = Advanced
+        CType(Find("BRunStatistics"), Button).PerformClick()
+        Return File.ReadAllText(Path.Combine(Folder, "input.csv")).Split({vbCrLf}, StringSplitOptions.None)
+    End Function
+
+    ' Answers the next file dialog from its own modal loop: types the name and clicks Open or Save.
+    Private Sub Answer(FileName As String)
+        Dim Clock As New Timer With {.Interval = 100}
+        AddHandler Clock.Tick, Sub()
+                                   Dim Dialog = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(o) o IsNot Form)
+                                   If Dialog Is Nothing Then Return
+                                   Clock.Dispose()
+                                   Dialog.Controls.OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = FileName
+                                   Dialog.Controls.OfType(Of Button).First(Function(b) b.Text = "Open" OrElse b.Text = "Save").PerformClick()
+                               End Sub
+        Clock.Start()
+    End Sub
+
+    <Fact>
+    Sub OpensWithItsResources()
+        Assert.Equal("Rand-O-meteR", Form.Text)
+        Assert.StartsWith("Program reads any file as a stream of bits", Find("LInfo01").Text)
+        Assert.NotNull(Form.Icon)
+    End Sub
+
+    <Fact>
+    Sub RunCountsRunsByLength()
+        ' 00001111 00110011 01010101: runs of 4, 4, 2, 2, 2, 2 and eight of 1, 24 bits in all.
+        Dim Lines = Run({&HF, &H33, &H55})
+
+        Assert.Equal("Group: ; Total: ; Stat: ; Percent ; Total: ; 12", Lines(0))
+        Assert.Equal({" 1;  8; 6; 75", " 2;  4; 3; 75", " 3;  0; 1; 0", " 4;  2; 0; 0"}, Lines.Skip(1).Take(4))
+        Assert.StartsWith("Total percentage similarity to random file: ;", Lines(5))
+        Assert.Equal("Result of 100 indicate that file is perfectly random", Lines(6))
+        Assert.True(Find("LDone").Visible)
+        Assert.Equal("Your file is in " & Lines(5).Split(";"c)(1) & "% random. ", Find("LDone").Text)
+        Assert.False(File.Exists(Path.Combine(Folder, "input.tmpbin")))
+    End Sub
+
+    <Fact>
+    Sub RunLongerThan1024BitsScores91()
+        ' 1100 zero bytes span several reads and batches before the closing ones end the run.
+        Dim Input(1100) As Byte
+        Input(1100) = &HFF
+        Dim Lines = Run(Input)
+
+        Assert.Equal("Group: ; Total: ; Stat: ; Percent ; Total: ; 4404", Lines(0))
+        Assert.Equal(" 8800;  1; 0; 0", Lines(8800))
+        Assert.Equal("Total percentage similarity to random file: ; 91", Lines(8801))
+    End Sub
+
+    <Fact>
+    Sub RunWithFileWritesEveryBitToTmpFile()
+        Dim Input = Enumerable.Range(0, 256).Select(Function(n) CByte(n)).ToArray()
+        Run(Input, MakeFile:=True)
+
+        Assert.Equal(String.Concat(Input.Select(Function(b) Form.IntToBin(b))),
+                     File.ReadAllText(Path.Combine(Folder, "input.tmpbin")))
+    End Sub
+
+    <Fact>
+    Sub AdvancedStatisticsCountEach256BitBlock()
+        ' 64 bytes of 01010101 make two blocks of 256 runs of length 1.
+        Dim Lines = Run(Enumerable.Repeat(CByte(&H55), 64).ToArray(), MakeFile:=True, Advanced:=True)
+
+        Assert.Equal({"Groups of: ", "1; 2; 3; 4; 5; 6; 7; 8; 9; 10; 11; 12; 13; 14; 15; 16; 17; 18; 19; 20; 21; 22; 23; 24; 25;", " ", " 256; ", " 256;"},
+                     Lines.Skip(4))
+    End Sub
+
+    <Theory>
+    <InlineData("data.txt", True, "data.csv")>
+    <InlineData("data.7z", True, "data.csv")>
+    <InlineData("data.txt", False, "kept.csv")>
+    Sub OpenFileFillsNames(Name As String, SameName As Boolean, Statistics As String)
+        File.WriteAllText(Path.Combine(Folder, Name), "")
+        Find("TBStatisticsFile").Text = Path.Combine(Folder, "kept.csv")
+        CType(Find("CBAutoName"), CheckBox).Checked = SameName
+        Answer(Path.Combine(Folder, Name))
+        CType(Find("BOpenFile"), Button).PerformClick()
+
+        Assert.Equal(Path.Combine(Folder, Name), Find("TBOpenFile").Text)
+        Assert.Equal(Path.Combine(Folder, Statistics), Find("TBStatisticsFile").Text)
+        If Name = "data.txt" Then Assert.Equal(Path.Combine(Folder, "data.tmpbin"), Find("TBTmpFile").Text)
+    End Sub
+
+    <Fact>
+    Sub StatsFileFillsName()
+        Answer(Path.Combine(Folder, "out.csv"))
+        CType(Find("BStatisticsFile"), Button).PerformClick()
+
+        Assert.Equal(Path.Combine(Folder, "out.csv"), Find("TBStatisticsFile").Text)
+    End Sub
+
+    <Fact>
+    Sub ClickingResultHidesIt()
+        Find("LDone").Visible = True
+        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Find("LDone"), {EventArgs.Empty})
+        Assert.False(Find("LDone").Visible)
+    End Sub
+
+    <Fact>
+    Sub IntToBinGivesEightBitsMostSignificantFirst()
+        Assert.Equal("00000101", Form.IntToBin(5))
+        Assert.Equal("00101100", Form.IntToBin(300))
+    End Sub
+End Class
