@@ -1,21 +1,21 @@
 Public Class Form1Tests
     Implements IDisposable
 
-    Private ReadOnly Form As New Form1
+    Private ReadOnly Window As New Form1
     Private ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
 
     Sub New()
         Directory.CreateDirectory(Folder)
-        Form.Show()
+        Window.Show()
     End Sub
 
     Sub Dispose() Implements IDisposable.Dispose
-        Form.Dispose()
+        Window.Dispose()
         Directory.Delete(Folder, True)
     End Sub
 
     Private Function Find(Name As String) As Control
-        Return Form.Controls(Name)
+        Return Window.Controls(Name)
     End Function
 
     ' Writes the input, points the window's boxes at it and clicks Run; returns the statistics.
@@ -34,7 +34,7 @@ Public Class Form1Tests
     Private Sub Answer(FileName As String)
         Dim Clock As New Timer With {.Interval = 100}
         AddHandler Clock.Tick, Sub()
-                                   Dim Dialog = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(o) o IsNot Form)
+                                   Dim Dialog = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(o) o IsNot Window)
                                    If Dialog Is Nothing Then Return
                                    Clock.Dispose()
                                    Dialog.Controls.OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = FileName
@@ -45,9 +45,9 @@ Public Class Form1Tests
 
     <Fact>
     Sub OpensWithItsResources()
-        Assert.Equal("Rand-O-meteR", Form.Text)
+        Assert.Equal("Rand-O-meteR", Window.Text)
         Assert.StartsWith("Program reads any file as a stream of bits", Find("LInfo01").Text)
-        Assert.NotNull(Form.Icon)
+        Assert.NotNull(Window.Icon)
     End Sub
 
     <Fact>
@@ -81,7 +81,7 @@ Public Class Form1Tests
         Dim Input = Enumerable.Range(0, 256).Select(Function(n) CByte(n)).ToArray()
         Run(Input, MakeFile:=True)
 
-        Assert.Equal(String.Concat(Input.Select(Function(b) Form.IntToBin(b))),
+        Assert.Equal(String.Concat(Input.Select(Function(b) Window.IntToBin(b))),
                      File.ReadAllText(Path.Combine(Folder, "input.tmpbin")))
     End Sub
 
@@ -127,7 +127,7 @@ Public Class Form1Tests
 
     <Fact>
     Sub IntToBinGivesEightBitsMostSignificantFirst()
-        Assert.Equal("00000101", Form.IntToBin(5))
-        Assert.Equal("00101100", Form.IntToBin(300))
+        Assert.Equal("00000101", Window.IntToBin(5))
+        Assert.Equal("00101100", Window.IntToBin(300))
     End Sub
 End Class
