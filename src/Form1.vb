@@ -37,8 +37,10 @@ Public Class Form1
         Dim MyNumber As Integer
         Dim ii As Long
         Dim jj As Long
+        Dim StatBase As Long
         ' Index 0 holds the longest run seen, and indices from 1 count runs by their length. The
-        ' slots from 140000 up hold the expected counts and the percentages.
+        ' slots on either side of StatBase, past the run counts, hold the expected counts and the
+        ' percentages.
         Dim ResultSequences(280002) As Long
 
         LDone.Visible = False
@@ -47,11 +49,12 @@ Public Class Form1
         MyFile = fso.OpenTextFile(TBOpenFile.Text, 1)
 
         ' Both branches count runs the same way. Only this one also writes the bits to the tmp
-        ' file.
-        If CBOnlyMemory.CheckState = CheckState.Unchecked Then
+        ' file, which the advanced statistics read.
+        If CBOnlyMemory.CheckState = CheckState.Unchecked Or CBAdvanced.Checked Then
             MyOutFile = fso.CreateTextFile(TBTmpFile.Text, 1)
 
             OutString = ""
+            UniqueCount = 1
             Do Until MyFile.AtEndOfStream
                 MyString = MyFile.Read(1024)
 
@@ -61,7 +64,7 @@ Public Class Form1
                     OutString = OutString & IntToBin(MyNumber)
                     ' Runs are counted in batches of at least 4096 bits, or once input ends.
                     If Len(OutString) >= 4096 Or MyFile.AtEndOfStream Then
-                        UniqueCount = 1
+                        If UniqueCount + Len(OutString) > UBound(ResultSequences) Then ReDim Preserve ResultSequences(2 * (UniqueCount + Len(OutString)))
 
                         For jj = 1 To Len(OutString) - 1
                             If Mid(OutString, jj, 1) = Mid(OutString, jj + 1, 1) Then
@@ -76,10 +79,10 @@ Public Class Form1
                         Next
 
                         ' The last run may continue into the next batch, so it is held back
-                        ' uncounted and carried over. The tmp file still gets every bit exactly
-                        ' once.
-                        MyOutFile.Write(Strings.Left(OutString, Len(OutString) - UniqueCount))
-                        OutString = Strings.Right(OutString, UniqueCount)
+                        ' uncounted: its length carries over with its last bit. The tmp file still
+                        ' gets every bit exactly once.
+                        MyOutFile.Write(Strings.Left(OutString, Len(OutString) - 1))
+                        OutString = Strings.Right(OutString, 1)
                     End If
                 Next ii
 
@@ -89,9 +92,13 @@ Public Class Form1
             MyFile.close()
 
             ' Counts the run still carried over when input ends.
+            If ResultSequences(0) < UniqueCount Then
+                ResultSequences(0) = UniqueCount
+            End If
             ResultSequences(UniqueCount) = ResultSequences(UniqueCount) + 1
         Else
             OutString = ""
+            UniqueCount = 1
             Do Until MyFile.AtEndOfStream
                 MyString = MyFile.Read(1024)
 
@@ -100,7 +107,7 @@ Public Class Form1
 
                     OutString = OutString & IntToBin(MyNumber)
                     If Len(OutString) >= 4096 Or MyFile.AtEndOfStream Then
-                        UniqueCount = 1
+                        If UniqueCount + Len(OutString) > UBound(ResultSequences) Then ReDim Preserve ResultSequences(2 * (UniqueCount + Len(OutString)))
 
                         For jj = 1 To Len(OutString) - 1
                             If Mid(OutString, jj, 1) = Mid(OutString, jj + 1, 1) Then
@@ -114,64 +121,69 @@ Public Class Form1
                             End If
                         Next
 
-                        OutString = Strings.Right(OutString, UniqueCount)
+                        OutString = Strings.Right(OutString, 1)
                     End If
                 Next ii
 
             Loop
             MyFile.close()
 
+            If ResultSequences(0) < UniqueCount Then
+                ResultSequences(0) = UniqueCount
+            End If
             ResultSequences(UniqueCount) = ResultSequences(UniqueCount) + 1
         End If
 
         '----Make statistics
+        StatBase = 2 * ResultSequences(0) + 1
+        ReDim Preserve ResultSequences(StatBase + ResultSequences(0) + 1)
         MyOutFile = fso.CreateTextFile(TBStatisticsFile.Text, 1)
         MyOutFile.Write("Group: ; Total: ; Stat: ; Percent ; Total: ;")
 
         ' Summing count times length gives the total number of bits.
         For jj = 1 To ResultSequences(0)
-            ResultSequences(140000) = ResultSequences(140000) + ResultSequences(jj) * jj
+            ResultSequences(StatBase) = ResultSequences(StatBase) + ResultSequences(jj) * jj
         Next jj
-        ResultSequences(140000) = ResultSequences(140000) \ 2
-        MyOutFile.WriteLine(Str(ResultSequences(140000)))
+        ResultSequences(StatBase) = ResultSequences(StatBase) \ 2
+        MyOutFile.WriteLine(Str(ResultSequences(StatBase)))
 
         For jj = 1 To ResultSequences(0)
             ' A random source should give about half as many runs of each length as of the one
             ' before. For 8000 bits, the expected counts for lengths 1, 2 and 3 are 2000, 1000 and
             ' 500.
-            ResultSequences(140000 - jj) = ResultSequences(140000 - jj + 1) \ 2
-            MyOutFile.Write(Str(jj) & "; " & Str(ResultSequences(jj)) & ";" & Str(ResultSequences(140000 - jj)) & ";")
+            ResultSequences(StatBase - jj) = ResultSequences(StatBase - jj + 1) \ 2
+            MyOutFile.Write(Str(jj) & "; " & Str(ResultSequences(jj)) & ";" & Str(ResultSequences(StatBase - jj)) & ";")
             If ResultSequences(jj) = 0 Then
-                ResultSequences(140000 + jj) = 0
+                ResultSequences(StatBase + jj) = 0
             Else
                 ' The expected count is shown as a percentage of the observed one. A length never
                 ' seen scores 0.
-                ResultSequences(140000 + jj) = ResultSequences(140000 - jj) / ResultSequences(jj) * 100
+                ResultSequences(StatBase + jj) = ResultSequences(StatBase - jj) / ResultSequences(jj) * 100
             End If
-            MyOutFile.WriteLine(Str(ResultSequences(140000 + jj)))
+            MyOutFile.WriteLine(Str(ResultSequences(StatBase + jj)))
 
-            ' Only lengths 1 to 20 feed the overall score.
-            If jj < 21 Then
-                ResultSequences(140001) = ResultSequences(140001) + ResultSequences(140000 + jj)
+            ' Only lengths 1 to 20 feed the overall score. It gathers in the slot of length 1, which
+            ' already holds that length's percentage.
+            If jj > 1 And jj < 21 Then
+                ResultSequences(StatBase + 1) = ResultSequences(StatBase + 1) + ResultSequences(StatBase + jj)
             End If
         Next jj
 
         ' Any run longer than 1024 bits replaces the computed score with a fixed 91.
         If ResultSequences(0) > 1024 Then
-            ResultSequences(140001) = 91
+            ResultSequences(StatBase + 1) = 91
         Else
-            ResultSequences(140001) = ResultSequences(140001) / 20
+            ResultSequences(StatBase + 1) = ResultSequences(StatBase + 1) / 20
         End If
 
 
-        MyOutFile.WriteLine("Total percentage similarity to random file: ;" & Str(ResultSequences(140001)))
+        MyOutFile.WriteLine("Total percentage similarity to random file: ;" & Str(ResultSequences(StatBase + 1)))
         MyOutFile.WriteLine("Result of 100 indicate that file is perfectly random")
 
-        LDone.Text = "Your file is in " & Str(ResultSequences(140001)) & "% random. "
+        LDone.Text = "Your file is in " & Str(ResultSequences(StatBase + 1)) & "% random. "
 
         If CBAdvanced.Checked Then
-            ' Reads the tmp file, which only a run with "Do not make a file" unchecked writes.
-            ' Otherwise it may be missing or left from an earlier file.
+            ' Reads the tmp file that the run above wrote.
             MyFile = fso.OpenTextFile(TBTmpFile.Text, 1)
 
             MyOutFile.WriteLine("Groups of: ")
@@ -202,6 +214,9 @@ Public Class Form1
                     End If
                 Next
 
+                If ResultSequences(0) < UniqueCount Then
+                    ResultSequences(0) = UniqueCount
+                End If
                 ResultSequences(UniqueCount) = ResultSequences(UniqueCount) + 1
 
                 MyOutFile.WriteLine(" ")
@@ -213,6 +228,7 @@ Public Class Form1
             Loop
 
             MyFile.close()
+            If CBOnlyMemory.Checked Then Kill(TBTmpFile.Text)
         End If
 
         MyOutFile.Close()

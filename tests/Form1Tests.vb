@@ -57,41 +57,49 @@ Public Class Form1Tests
 
         Assert.Equal("Group: ; Total: ; Stat: ; Percent ; Total: ; 12", Lines(0))
         Assert.Equal({" 1;  8; 6; 75", " 2;  4; 3; 75", " 3;  0; 1; 0", " 4;  2; 0; 0"}, Lines.Skip(1).Take(4))
-        Assert.StartsWith("Total percentage similarity to random file: ;", Lines(5))
+        ' (75 + 75 + 0 + 0) / 20, with length 1 counted once.
+        Assert.Equal("Total percentage similarity to random file: ; 8", Lines(5))
         Assert.Equal("Result of 100 indicate that file is perfectly random", Lines(6))
         Assert.True(Find("LDone").Visible)
         Assert.Equal("Your file is in " & Lines(5).Split(";"c)(1) & "% random. ", Find("LDone").Text)
         Assert.False(File.Exists(Path.Combine(Folder, "input.tmpbin")))
     End Sub
 
-    <Fact>
-    Sub RunLongerThan1024BitsScores91()
-        ' 1100 zero bytes span several reads and batches before the closing ones end the run.
-        Dim Input(1100) As Byte
-        Input(1100) = &HFF
+    <Theory>
+    <InlineData(1100)>
+    <InlineData(36000)>
+    Sub RunLongerThan1024BitsScores91(Zeros As Integer)
+        ' The zero bytes span several reads and batches before the closing ones end the run; 36000
+        ' of them make a run longer than the 280002 slots the counts start with.
+        Dim Input(Zeros) As Byte
+        Input(Zeros) = &HFF
         Dim Lines = Run(Input)
 
-        Assert.Equal("Group: ; Total: ; Stat: ; Percent ; Total: ; 4404", Lines(0))
-        Assert.Equal(" 8800;  1; 0; 0", Lines(8800))
-        Assert.Equal("Total percentage similarity to random file: ; 91", Lines(8801))
+        Assert.Equal("Group: ; Total: ; Stat: ; Percent ; Total: ;" & Str(4 * Zeros + 4), Lines(0))
+        Assert.Equal(Str(8 * Zeros) & ";  1; 0; 0", Lines(8 * Zeros))
+        Assert.Equal("Total percentage similarity to random file: ; 91", Lines(8 * Zeros + 1))
     End Sub
 
     <Fact>
     Sub RunWithFileWritesEveryBitToTmpFile()
-        Dim Input = Enumerable.Range(0, 256).Select(Function(n) CByte(n)).ToArray()
+        ' 8192 bits make two batches.
+        Dim Input = Enumerable.Range(0, 1024).Select(Function(n) CByte(n Mod 256)).ToArray()
         Run(Input, MakeFile:=True)
 
         Assert.Equal(String.Concat(Input.Select(Function(b) Window.IntToBin(b))),
                      File.ReadAllText(Path.Combine(Folder, "input.tmpbin")))
     End Sub
 
-    <Fact>
-    Sub AdvancedStatisticsCountEach256BitBlock()
+    <Theory>
+    <InlineData(True)>
+    <InlineData(False)>
+    Sub AdvancedStatisticsCountEach256BitBlock(MakeFile As Boolean)
         ' 64 bytes of 01010101 make two blocks of 256 runs of length 1.
-        Dim Lines = Run(Enumerable.Repeat(CByte(&H55), 64).ToArray(), MakeFile:=True, Advanced:=True)
+        Dim Lines = Run(Enumerable.Repeat(CByte(&H55), 64).ToArray(), MakeFile, Advanced:=True)
 
         Assert.Equal({"Groups of: ", "1; 2; 3; 4; 5; 6; 7; 8; 9; 10; 11; 12; 13; 14; 15; 16; 17; 18; 19; 20; 21; 22; 23; 24; 25;", " ", " 256; ", " 256;"},
                      Lines.Skip(4))
+        Assert.Equal(MakeFile, File.Exists(Path.Combine(Folder, "input.tmpbin")))
     End Sub
 
     <Theory>
