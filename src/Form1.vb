@@ -27,7 +27,7 @@ Public Class Form1
     Private Sub BRunStatistics_Click(sender As Object, e As EventArgs) Handles BRunStatistics.Click
 
         Dim MyArray(8388607) As Char
-        Dim UniqueCount As Integer
+        Dim RunLength As Integer
 
         Dim fso As Object
         Dim MyFile As Object
@@ -54,7 +54,7 @@ Public Class Form1
             MyOutFile = fso.CreateTextFile(TBTmpFile.Text, 1)
 
             OutString = ""
-            UniqueCount = 1
+            RunLength = 1
             Do Until MyFile.AtEndOfStream
                 MyString = MyFile.Read(1024)
 
@@ -64,17 +64,17 @@ Public Class Form1
                     OutString = OutString & IntToBin(MyNumber)
                     ' Runs are counted in batches of at least 4096 bits, or once input ends.
                     If Len(OutString) >= 4096 Or MyFile.AtEndOfStream Then
-                        If UniqueCount + Len(OutString) > UBound(ResultSequences) Then ReDim Preserve ResultSequences(2 * (UniqueCount + Len(OutString)))
+                        If RunLength + Len(OutString) > UBound(ResultSequences) Then ReDim Preserve ResultSequences(2 * (RunLength + Len(OutString)))
 
                         For jj = 1 To Len(OutString) - 1
                             If Mid(OutString, jj, 1) = Mid(OutString, jj + 1, 1) Then
-                                UniqueCount = UniqueCount + 1
+                                RunLength = RunLength + 1
                             Else
-                                If ResultSequences(0) < UniqueCount Then
-                                    ResultSequences(0) = UniqueCount
+                                If ResultSequences(0) < RunLength Then
+                                    ResultSequences(0) = RunLength
                                 End If
-                                ResultSequences(UniqueCount) = ResultSequences(UniqueCount) + 1
-                                UniqueCount = 1
+                                ResultSequences(RunLength) = ResultSequences(RunLength) + 1
+                                RunLength = 1
                             End If
                         Next
 
@@ -92,13 +92,13 @@ Public Class Form1
             MyFile.close()
 
             ' Counts the run still carried over when input ends.
-            If ResultSequences(0) < UniqueCount Then
-                ResultSequences(0) = UniqueCount
+            If ResultSequences(0) < RunLength Then
+                ResultSequences(0) = RunLength
             End If
-            ResultSequences(UniqueCount) = ResultSequences(UniqueCount) + 1
+            ResultSequences(RunLength) = ResultSequences(RunLength) + 1
         Else
             OutString = ""
-            UniqueCount = 1
+            RunLength = 1
             Do Until MyFile.AtEndOfStream
                 MyString = MyFile.Read(1024)
 
@@ -107,17 +107,17 @@ Public Class Form1
 
                     OutString = OutString & IntToBin(MyNumber)
                     If Len(OutString) >= 4096 Or MyFile.AtEndOfStream Then
-                        If UniqueCount + Len(OutString) > UBound(ResultSequences) Then ReDim Preserve ResultSequences(2 * (UniqueCount + Len(OutString)))
+                        If RunLength + Len(OutString) > UBound(ResultSequences) Then ReDim Preserve ResultSequences(2 * (RunLength + Len(OutString)))
 
                         For jj = 1 To Len(OutString) - 1
                             If Mid(OutString, jj, 1) = Mid(OutString, jj + 1, 1) Then
-                                UniqueCount = UniqueCount + 1
+                                RunLength = RunLength + 1
                             Else
-                                If ResultSequences(0) < UniqueCount Then
-                                    ResultSequences(0) = UniqueCount
+                                If ResultSequences(0) < RunLength Then
+                                    ResultSequences(0) = RunLength
                                 End If
-                                ResultSequences(UniqueCount) = ResultSequences(UniqueCount) + 1
-                                UniqueCount = 1
+                                ResultSequences(RunLength) = ResultSequences(RunLength) + 1
+                                RunLength = 1
                             End If
                         Next
 
@@ -128,10 +128,10 @@ Public Class Form1
             Loop
             MyFile.close()
 
-            If ResultSequences(0) < UniqueCount Then
-                ResultSequences(0) = UniqueCount
+            If ResultSequences(0) < RunLength Then
+                ResultSequences(0) = RunLength
             End If
-            ResultSequences(UniqueCount) = ResultSequences(UniqueCount) + 1
+            ResultSequences(RunLength) = ResultSequences(RunLength) + 1
         End If
 
         '----Make statistics
@@ -200,24 +200,24 @@ Public Class Form1
                 Next
 
                 ResultSequences(0) = 0
-                UniqueCount = 1
+                RunLength = 1
 
                 For jj = 1 To Len(MyString) - 1
                     If MyArray(jj) = MyArray(jj + 1) Then
-                        UniqueCount = UniqueCount + 1
+                        RunLength = RunLength + 1
                     Else
-                        If ResultSequences(0) < UniqueCount Then
-                            ResultSequences(0) = UniqueCount
+                        If ResultSequences(0) < RunLength Then
+                            ResultSequences(0) = RunLength
                         End If
-                        ResultSequences(UniqueCount) = ResultSequences(UniqueCount) + 1
-                        UniqueCount = 1
+                        ResultSequences(RunLength) = ResultSequences(RunLength) + 1
+                        RunLength = 1
                     End If
                 Next
 
-                If ResultSequences(0) < UniqueCount Then
-                    ResultSequences(0) = UniqueCount
+                If ResultSequences(0) < RunLength Then
+                    ResultSequences(0) = RunLength
                 End If
-                ResultSequences(UniqueCount) = ResultSequences(UniqueCount) + 1
+                ResultSequences(RunLength) = ResultSequences(RunLength) + 1
 
                 MyOutFile.WriteLine(" ")
 
